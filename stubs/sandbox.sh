@@ -29,7 +29,7 @@ if [ -z "$DISPLAY" ]; then
     export DISPLAY=:$(cat "$displays")
     rm "$displays"
     openbox >/dev/null 2>&1 &
-    trayer --edge bottom --align right --widthtype request --height 24 >/dev/null 2>&1 &
+    trayer --edge top --align right --widthtype request --height 24 >/dev/null 2>&1 &
     sleep 1
 fi
 "$@"
