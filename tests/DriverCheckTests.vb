@@ -16,6 +16,15 @@ Public Class DriverCheckTests
     End Sub
 
     <Fact>
+    Public Sub CheckFromTheMenu_ClosesWithTheUpdateFoundBox()
+        Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
+            dialogs.Seen.Clear()
+            form.ToolStripMenuItem_driver_check_now.PerformClick()
+            Assert.Contains("Finished driver check. New updates to your graphics card were found!" & vbCrLf & "New version: 13.12", dialogs.Seen.Single())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SameInstalled_SaysLatest()
         Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
             Dim installed As String = SetAdapterValue("Catalyst_Version", "13.12")

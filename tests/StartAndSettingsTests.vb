@@ -85,6 +85,26 @@ Public Class StartAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub Support_ListsTheSupportedCards()
+        Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
+            dialogs.Seen.Clear()
+            form.Button_support.PerformClick()
+            Dim support As String() = dialogs.Seen.Single().Split("|"c)
+            Assert.Equal("List of supported graphics products", support(0))
+            Assert.Contains("AMD Radeon HD 7660D/7560D Series", support(1).Split({vbCrLf}, StringSplitOptions.None))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F1Help_ExplainsRunningAsAdministrator()
+        Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
+            dialogs.Seen.Clear()
+            GetType(Control).GetMethod("OnHelpRequested", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {New HelpEventArgs(Drawing.Point.Empty)})
+            Assert.StartsWith("Help on Admin priviledges|To run this program as an Administrator", dialogs.Seen.Single())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub About_ShowsTheAssemblyInformation()
         Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
             dialogs.Seen.Clear()
