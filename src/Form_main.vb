@@ -13,7 +13,7 @@ Public Class Form_main
     ''' <summary>
     ''' This runs a WMI query while the form is being constructed, before Load.
     ''' </summary>
-    Public AMD As Boolean = GetGraphicsCardName().Contains("AMD") 'check to see if AMD card is present
+    Public AMD As Boolean = System.Text.RegularExpressions.Regex.IsMatch(GetGraphicsCardName(), "AMD|ATI") 'check to see if AMD card is present
     Public OS As String = My.Computer.Info.OSFullName 'Get OS
     Public is_laptop As Boolean = is_laptop_func() 'check the needed in global scope
     Public download_address As String
@@ -223,7 +223,7 @@ Public Class Form_main
 
         Dim reg_key_ccc_ver As Microsoft.Win32.RegistryKey 'open another key for the version of CCC - Catalyst Control Center
         reg_key_ccc_ver = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\ATI\ACE\Settings\APM", False)
-        myDetails(4) = reg_key_ccc_ver.GetValue("LastImportedVersion", "Unable to get CCC version").ToString
+        myDetails(4) = If(reg_key_ccc_ver?.GetValue("LastImportedVersion"), "Unable to get CCC version").ToString
 
         Return myDetails
     End Function
@@ -437,21 +437,28 @@ Public Class Form_main
 
 
         ' The version text starts 26 characters after the marker and is 5 characters long, or 4 on
-        ' legacy pages. If the marker is absent, IndexOf gives -1, so reading starts at index 25,
-        ' and a Substring or Parse failure is not caught in this method. Replacing "." with the
-        ' culture separator lets "13.12" parse as 13.12 under a culture that uses a comma.
-        latest_rev = Decimal.Parse(tmp_page_str.Substring(tmp_page_str.IndexOf("RevisionNumberOWSTEXT\") + 21 + 5, off_dig).Replace(".", commachar))
-        ' The 19 characters hold the date, a "T" and the time. The T becomes a space to fit the
-        ' pattern, and invariant culture keeps the parse the same in every locale.
-        latest_rel_date = Date.ParseExact(tmp_page_str.Substring(tmp_page_str.IndexOf("ReleaseDateOWSDATE\") + 18 + 5, 19).Replace("T", " "), "yyyy-MM-dd hh:mm:ss", Globalization.CultureInfo.InvariantCulture)
+        ' legacy pages; a shorter version such as 14.4 ends in the backslash before its closing
+        ' quote, which is trimmed. If the marker is absent, IndexOf gives -1, so reading starts at
+        ' index 25, and a Substring or Parse failure ends the check with a message. Replacing "."
+        ' with the culture separator lets "13.12" parse as 13.12 under a culture that uses a comma.
+        Try
+            latest_rev = Decimal.Parse(tmp_page_str.Substring(tmp_page_str.IndexOf("RevisionNumberOWSTEXT\") + 21 + 5, off_dig).TrimEnd("\"c).Replace(".", commachar))
+            ' The 19 characters hold the date, a "T" and the 24-hour time. The T becomes a space to
+            ' fit the pattern, and invariant culture keeps the parse the same in every locale.
+            latest_rel_date = Date.ParseExact(tmp_page_str.Substring(tmp_page_str.IndexOf("ReleaseDateOWSDATE\") + 18 + 5, 19).Replace("T", " "), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+        Catch oops As Exception
+            ProgressBar_upd.Style = Windows.Forms.ProgressBarStyle.Continuous
+            Me.Cursor = Windows.Forms.Cursors.Arrow
+            MsgBox("Error downloading new version info. Configuring the app to run with admin rights or checking your Internet connection may fix the problem." & Microsoft.VisualBasic.vbCrLf & "Message: " & oops.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
+            Exit Sub
+        End Try
         myCatVer = GetMyCatalystVer()
         Dim md_Ver As String = myCatVer(0)
 
 
-        ' The comparison is numeric, not part by part: "13.9" parses as 13.90 and counts as newer
-        ' than "13.12". If Catalyst_Version is missing, the default message text reaches
-        ' Decimal.Parse and throws.
-        If latest_rev > Decimal.Parse(md_Ver.Replace(".", commachar)) Then
+        ' The comparison is part by part, as versions: "13.12" is newer than "13.9". If
+        ' Catalyst_Version is missing, the default message text reaches Version and throws.
+        If New Version(latest_rev.ToString.Replace(commachar, ".")) > New Version(md_Ver) Then
             PictureBox1.Image = My.Resources.Alert48
             Label_status.Text = "You must update your Catalyst drivers. Release date: " + latest_rel_date.ToShortDateString()
             If NotifyIcon_main.Visible Then

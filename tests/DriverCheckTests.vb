@@ -25,13 +25,17 @@ Public Class DriverCheckTests
     End Sub
 
     <Fact>
-    Public Sub SameInstalled_SaysLatest()
+    Public Sub SameInstalled_SaysLatest_139IsOlderThan1312()
         Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
             Dim installed As String = SetAdapterValue("Catalyst_Version", "13.12")
             Try
                 CheckOnTimer(form)
                 Assert.Equal("You have the latest version available.", form.Label_status.Text)
                 Assert.Equal("Latest version available: 13.12", form.Label_latest_ver.Text)
+
+                SetAdapterValue("Catalyst_Version", "13.9")
+                CheckOnTimer(form)
+                Assert.StartsWith("You must update your Catalyst drivers.", form.Label_status.Text)
             Finally
                 SetAdapterValue("Catalyst_Version", installed)
             End Try
@@ -76,7 +80,7 @@ Public Class DriverCheckTests
 
     <Fact>
     Public Sub LegacyCard_ReadsTheLegacyPage()
-        Dim card As String = SetAdapterValue("DriverDesc", "AMD Radeon HD 4600 Series")
+        Dim card As String = SetAdapterValue("DriverDesc", "ATI Radeon HD 4600 Series")
         Try
             Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
                 Assert.Equal("Latest version available: 13.1", form.Label_latest_ver.Text)
@@ -134,6 +138,27 @@ Public Class DriverCheckTests
                 IO.Directory.Move(pages & ".away", pages)
             End Try
             Assert.Contains("Error downloading new version info.", dialogs.Seen.Single())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PageReading_AfternoonReleaseFourCharacterVersionAndMissingMarker()
+        Dim page As String = Served("en-us/download/desktop/index.html")
+        Dim served_page As String = IO.File.ReadAllText(page)
+        Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
+            Try
+                IO.File.WriteAllText(page, served_page.Replace("13.12", "14.4").Replace("T00:", "T13:"))
+                CheckOnTimer(form)
+                Assert.Equal("Latest version available: 14.4", form.Label_latest_ver.Text)
+                Assert.Equal("You must update your Catalyst drivers. Release date: " & New Date(2013, 12, 18).ToShortDateString(), form.Label_status.Text)
+
+                IO.File.WriteAllText(page, served_page.Replace("RevisionNumberOWSTEXT", "Revision"))
+                dialogs.Seen.Clear()
+                CheckOnTimer(form)
+                Assert.Contains("Error downloading new version info.", dialogs.Seen.Single())
+            Finally
+                IO.File.WriteAllText(page, served_page)
+            End Try
         End Using
     End Sub
 End Class

@@ -16,6 +16,16 @@ Public Class StartAndSettingsTests
                           "Catalyst Control Center version: 2013.1111.1829.33208", "Driver version: 13.250.18.0",
                           "Driver date: 11-12-2013"}, form.TextBox_info.Lines)
         End Using
+
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\ATI\ACE\Settings\APM")
+        Try
+            Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
+                Assert.Contains("Catalyst Control Center version: Unable to get CCC version", form.TextBox_info.Lines)
+                Assert.Equal("Latest version available: 13.12", form.Label_latest_ver.Text)
+            End Using
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\ATI\ACE\Settings\APM").SetValue("LastImportedVersion", "2013.1111.1829.33208")
+        End Try
     End Sub
 
     <Fact>
