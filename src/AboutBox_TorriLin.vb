@@ -83,6 +83,7 @@ Public Class AboutBox_TorriLin
             'Show your form.
 
             infoForm.ShowDialog()
+            infoForm.Dispose()
         End If
     End Sub
 

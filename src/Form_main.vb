@@ -48,6 +48,7 @@ Public Class Form_main
             If (readValue = "none" Or (Not readValue = My.Application.Info.DirectoryPath & "\AutoGraphicsUpdater.exe /autorun")) Then
                 reg_key_run.SetValue("AutoGraphicsUpdater", My.Application.Info.DirectoryPath & "\AutoGraphicsUpdater.exe /autorun")
             End If
+            reg_key_run.Close()
         End If
 
 
@@ -220,10 +221,12 @@ Public Class Form_main
         myDetails(1) = reg_key_driver_info.GetValue("DriverVersion", "Unable to get Driver Version").ToString
         myDetails(2) = reg_key_driver_info.GetValue("DriverDate", "Unable to get Driver date").ToString
         myDetails(3) = reg_key_driver_info.GetValue("ProviderName", "Unable to get Manufacturer").ToString
+        reg_key_driver_info.Close()
 
         Dim reg_key_ccc_ver As Microsoft.Win32.RegistryKey 'open another key for the version of CCC - Catalyst Control Center
         reg_key_ccc_ver = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\ATI\ACE\Settings\APM", False)
         myDetails(4) = If(reg_key_ccc_ver?.GetValue("LastImportedVersion"), "Unable to get CCC version").ToString
+        reg_key_ccc_ver?.Close()
 
         Return myDetails
     End Function
@@ -278,6 +281,8 @@ Public Class Form_main
                 ' resolved or the network call fails, and that ends the check with a message.
                 status_net = My.Computer.Network.Ping("google.com")
             Catch ex As Exception
+                ProgressBar_upd.Style = Windows.Forms.ProgressBarStyle.Continuous
+                Me.Cursor = Windows.Forms.Cursors.Arrow
                 MsgBox("Error downloading new version info. Configuring the app to run with admin rights or checking your Internet connection may fix the problem." & Microsoft.VisualBasic.vbCrLf & "Error: " & ex.Message, vbExclamation, Nothing)
                 Exit Sub
             End Try
@@ -426,6 +431,8 @@ Public Class Form_main
         Try
             tmp_page_str = wcf.DownloadString(download_address)
         Catch oops As Exception
+            ProgressBar_upd.Style = Windows.Forms.ProgressBarStyle.Continuous
+            Me.Cursor = Windows.Forms.Cursors.Arrow
             MsgBox("Error downloading new version info. Configuring the app to run with admin rights or checking your Internet connection may fix the problem." & Microsoft.VisualBasic.vbCrLf & "Message: " & oops.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
             Exit Sub
         End Try
@@ -462,8 +469,11 @@ Public Class Form_main
             PictureBox1.Image = My.Resources.Alert48
             Label_status.Text = "You must update your Catalyst drivers. Release date: " + latest_rel_date.ToShortDateString()
             If NotifyIcon_main.Visible Then
-                ' Each check that finds an update while in the tray attaches these again. One
-                ' RemoveHandler on restore detaches one attachment.
+                ' Detached first, so that checks finding an update again while in the tray attach them
+                ' once, and the one RemoveHandler on restore detaches them.
+                RemoveHandler NotifyIcon_main.BalloonTipClicked, handler1
+                RemoveHandler NotifyIcon_main.DoubleClick, handler2
+                RemoveHandler NotifyIcon_main.DoubleClick, handler3
                 AddHandler NotifyIcon_main.BalloonTipClicked, handler1
                 AddHandler NotifyIcon_main.DoubleClick, handler2
                 AddHandler NotifyIcon_main.DoubleClick, handler3
@@ -757,7 +767,7 @@ Public Class Form_main
                 Me.ToolStripMenuItem_bootdelay.Text = "Delay until check at boot: " & My.Settings.BootDelay.ToString & " sec"
             End If
         Catch oops As Exception
-            If MsgBox(oops.InnerException.Message & Chr(13) & Chr(10) & "Please type a valid integer number (e.g. 60)", MsgBoxStyle.OkCancel + MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.Retry Then
+            If MsgBox(If(oops.InnerException, oops).Message & Chr(13) & Chr(10) & "Please type a valid integer number (e.g. 60)", MsgBoxStyle.OkCancel + MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.Retry Then
                 ToolStripMenuItem_bootdelay_Click(sender, e)
             End If
         End Try
