@@ -428,27 +428,18 @@ Public Class Form_main
         Dim wcf As New WebClient
         Dim tmp_page_str As String
         Dim latest_rel_date As Date
-        Try
-            tmp_page_str = wcf.DownloadString(download_address)
-        Catch oops As Exception
-            ProgressBar_upd.Style = Windows.Forms.ProgressBarStyle.Continuous
-            Me.Cursor = Windows.Forms.Cursors.Arrow
-            MsgBox("Error downloading new version info. Configuring the app to run with admin rights or checking your Internet connection may fix the problem." & Microsoft.VisualBasic.vbCrLf & "Message: " & oops.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
-            Exit Sub
-        End Try
-
-
         Dim latest_rev As Decimal
         Dim off_dig As Integer = 5
         If download_address.Contains("legacy") Then off_dig = 4
 
-
         ' The version text starts 26 characters after the marker and is 5 characters long, or 4 on
         ' legacy pages; a shorter version such as 14.4 ends in the backslash before its closing
         ' quote, which is trimmed. If the marker is absent, IndexOf gives -1, so reading starts at
-        ' index 25, and a Substring or Parse failure ends the check with a message. Replacing "."
-        ' with the culture separator lets "13.12" parse as 13.12 under a culture that uses a comma.
+        ' index 25, and a Substring or Parse failure ends the check with the download message.
+        ' Replacing "." with the culture separator lets "13.12" parse as 13.12 under a culture that
+        ' uses a comma.
         Try
+            tmp_page_str = wcf.DownloadString(download_address)
             latest_rev = Decimal.Parse(tmp_page_str.Substring(tmp_page_str.IndexOf("RevisionNumberOWSTEXT\") + 21 + 5, off_dig).TrimEnd("\"c).Replace(".", commachar))
             ' The 19 characters hold the date, a "T" and the 24-hour time. The T becomes a space to
             ' fit the pattern, and invariant culture keeps the parse the same in every locale.
