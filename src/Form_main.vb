@@ -18,11 +18,11 @@ Public Class Form_main
     Public is_laptop As Boolean = is_laptop_func() 'check the needed in global scope
     Public download_address As String
     ''' <summary>
-    ''' The delegates are kept in fields because RemoveHandler in Form1_Resize must get the same
+    ''' The delegates are kept in fields because RemoveHandler in Form_main_Resize must get the same
     ''' instances that AddHandler attached. AddressOf at each call would make new ones.
     ''' </summary>
     Public handler1 As EventHandler = AddressOf GoToDownload
-    Public handler2 As EventHandler = AddressOf Form_main_Shown
+    Public handler2 As EventHandler = AddressOf check_driver_updates
     Public handler3 As EventHandler = AddressOf load_installed_data
 
     ''' <summary>
@@ -109,7 +109,7 @@ Public Class Form_main
         ' Both threads only marshal back with BeginInvoke, so the registry read and the online
         ' check run on the UI thread after Load returns. The ping and the download hold the window
         ' while they run.
-        Dim renew_driver_check_Thread As New Threading.Thread(Sub() Form_main_Shown(sender, e))
+        Dim renew_driver_check_Thread As New Threading.Thread(Sub() check_driver_updates(sender, e))
         renew_driver_check_Thread.Start()
 
 
@@ -264,12 +264,12 @@ Public Class Form_main
     End Sub
 
 
-    Private Sub Form_main_Shown(sender As Object, e As EventArgs)
+    Private Sub check_driver_updates(sender As Object, e As EventArgs)
         If Me.InvokeRequired Then
             ' The lambda keeps the original sender, which AMD_routine later tests to decide
             ' whether a finished check shows a message box. Calls from Load or the timer pass the
             ' form, and menu clicks pass the menu item.
-            Dim newd As New Form_main_ShownDelegate(Sub() Form_main_Shown(sender, e))
+            Dim newd As New check_driver_updatesDelegate(Sub() check_driver_updates(sender, e))
             Me.BeginInvoke(newd)
         Else
             Me.ProgressBar_upd.Style = Windows.Forms.ProgressBarStyle.Marquee
@@ -314,7 +314,7 @@ Public Class Form_main
             MinimizeFootprint()
         End If
     End Sub
-    Private Delegate Sub Form_main_ShownDelegate()
+    Private Delegate Sub check_driver_updatesDelegate()
     Private Delegate Sub load_installed_dataDelegate()
 
     Private Sub AMD_CHECK(sender As Object, e As EventArgs)
@@ -496,7 +496,7 @@ Public Class Form_main
                         reg_key_driver_info.SetValue("Catalyst_Version", "13.12")
                         Me.LinkLabel_download.Visible = False
                         ' Re-runs the whole check so the corrected value is compared again.
-                        Form_main_Shown(sender, e)
+                        check_driver_updates(sender, e)
                     Catch ex As Exception
 
                         MsgBox("You must run this program as administrator to make the correction." & Microsoft.VisualBasic.vbCrLf & "Error: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxHelp, "Not an Administrator")
@@ -590,7 +590,7 @@ Public Class Form_main
     End Sub
 
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button_settings.Click
+    Private Sub Button_settings_Click(sender As Object, e As EventArgs) Handles Button_settings.Click
         ContextMenuStrip_settings.Show(Button_settings, 0, Button_settings.Height)
     End Sub
 
@@ -604,7 +604,7 @@ Public Class Form_main
     ''' Minimizing hides the window into the tray. Any other state detaches the balloon and
     ''' double-click handlers added after an update was found.
     ''' </summary>
-    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub Form_main_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
         If Me.WindowState = FormWindowState.Minimized Then
             Me.ShowInTaskbar = False
@@ -679,7 +679,7 @@ Public Class Form_main
     End Sub
 
     Private Sub ToolStripMenuItem_driver_check_now_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_driver_check_now.Click
-        Form_main_Shown(sender, e)
+        check_driver_updates(sender, e)
     End Sub
 
     Private Sub ToolStripMenuItem_exit_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_exit.Click
@@ -693,7 +693,7 @@ Public Class Form_main
     End Sub
 
     Private Sub ToolStripMenuItem_drv_upd_now_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_drv_upd_now.Click
-        Form_main_Shown(sender, e)
+        check_driver_updates(sender, e)
     End Sub
 
     ''' <summary>
@@ -722,7 +722,7 @@ Public Class Form_main
 
     Private Sub Timer_main_Tick(sender As Object, e As EventArgs) Handles Timer_main.Tick
         ' Passing Me as sender keeps the periodic check free of message boxes.
-        Form_main_Shown(Me, e)
+        check_driver_updates(Me, e)
         GC.Collect()
         MinimizeFootprint()
     End Sub
