@@ -28,7 +28,7 @@ Partial Class AboutBox_TorriLin
         Me.Label_version = New System.Windows.Forms.Label()
         Me.Label_Author = New System.Windows.Forms.Label()
         Me.LinkLabel_Site = New System.Windows.Forms.LinkLabel()
-        Me.Label_c = New System.Windows.Forms.Label()
+        Me.Label_copyright = New System.Windows.Forms.Label()
         Me.RichTextBox_Descr = New System.Windows.Forms.RichTextBox()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.PictureBox_Logo = New System.Windows.Forms.PictureBox()
@@ -99,15 +99,15 @@ Partial Class AboutBox_TorriLin
         Me.LinkLabel_Site.TabStop = True
         Me.LinkLabel_Site.Text = "Visit our website"
         '
-        'Label_c
+        'Label_copyright
         '
-        Me.Label_c.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.Label_c.AutoSize = True
-        Me.Label_c.Location = New System.Drawing.Point(193, 135)
-        Me.Label_c.Name = "Label_c"
-        Me.Label_c.Size = New System.Drawing.Size(166, 17)
-        Me.Label_c.TabIndex = 5
-        Me.Label_c.Text = "Copyright (c) 201X xxxxxx"
+        Me.Label_copyright.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.Label_copyright.AutoSize = True
+        Me.Label_copyright.Location = New System.Drawing.Point(193, 135)
+        Me.Label_copyright.Name = "Label_copyright"
+        Me.Label_copyright.Size = New System.Drawing.Size(166, 17)
+        Me.Label_copyright.TabIndex = 5
+        Me.Label_copyright.Text = "Copyright (c) 201X xxxxxx"
         '
         'RichTextBox_Descr
         '
@@ -134,7 +134,7 @@ Partial Class AboutBox_TorriLin
         Me.TableLayoutPanel1.Controls.Add(Me.PictureBox_Logo, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.Label_Author, 1, 3)
         Me.TableLayoutPanel1.Controls.Add(Me.LinkLabel_Site, 1, 5)
-        Me.TableLayoutPanel1.Controls.Add(Me.Label_c, 1, 4)
+        Me.TableLayoutPanel1.Controls.Add(Me.Label_copyright, 1, 4)
         Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
@@ -237,7 +237,7 @@ Partial Class AboutBox_TorriLin
     Friend WithEvents Label_version As System.Windows.Forms.Label
     Friend WithEvents Label_Author As System.Windows.Forms.Label
     Friend WithEvents LinkLabel_Site As System.Windows.Forms.LinkLabel
-    Friend WithEvents Label_c As System.Windows.Forms.Label
+    Friend WithEvents Label_copyright As System.Windows.Forms.Label
     Friend WithEvents PictureBox_Logo As System.Windows.Forms.PictureBox
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents RichTextBox_Descr As System.Windows.Forms.RichTextBox

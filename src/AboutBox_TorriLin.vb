@@ -5,7 +5,7 @@ Public Class AboutBox_TorriLin
         Label_Title.Text = My.Application.Info.Title
         Label_Author.Text = My.Application.Info.CompanyName
         Label_version.Text = "Version: " & My.Application.Info.Version.ToString
-        Label_c.Text = My.Application.Info.Copyright
+        Label_copyright.Text = My.Application.Info.Copyright
         LinkLabel_Site.Text = "Visit Vendor.example"
         Me.Text = "About " & My.Application.Info.Title
 

@@ -31,8 +31,8 @@ Partial Class Form_main
         Me.Label_status = New System.Windows.Forms.Label()
         Me.ProgressBar_upd = New System.Windows.Forms.ProgressBar()
         Me.Button_Exit = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
-        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
+        Me.Button_about = New System.Windows.Forms.Button()
+        Me.LinkLabel_site = New System.Windows.Forms.LinkLabel()
         Me.NotifyIcon_main = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.ContextMenuStrip_taskbar = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ToolStripMenuItem_exit = New System.Windows.Forms.ToolStripMenuItem()
@@ -54,12 +54,12 @@ Partial Class Form_main
         Me.ToolStripMenuItem_notif_uptodate = New System.Windows.Forms.ToolStripMenuItem()
         Me.Button_support = New System.Windows.Forms.Button()
         Me.ToolTip_main = New System.Windows.Forms.ToolTip(Me.components)
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox_status = New System.Windows.Forms.PictureBox()
         Me.Timer_main = New System.Windows.Forms.Timer(Me.components)
         Me.ToolStripMenuItem_bootdelay = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStrip_taskbar.SuspendLayout()
         Me.ContextMenuStrip_settings.SuspendLayout()
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox_status, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Label_installed_ver
@@ -143,29 +143,29 @@ Partial Class Form_main
         Me.ToolTip_main.SetToolTip(Me.Button_Exit, "Why do this?")
         Me.Button_Exit.UseVisualStyleBackColor = True
         '
-        'Button2
+        'Button_about
         '
-        Me.Button2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button2.Location = New System.Drawing.Point(561, 394)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(75, 25)
-        Me.Button2.TabIndex = 8
-        Me.Button2.Text = "About..."
-        Me.ToolTip_main.SetToolTip(Me.Button2, "Displays program information")
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.Button_about.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Button_about.Location = New System.Drawing.Point(561, 394)
+        Me.Button_about.Name = "Button_about"
+        Me.Button_about.Size = New System.Drawing.Size(75, 25)
+        Me.Button_about.TabIndex = 8
+        Me.Button_about.Text = "About..."
+        Me.ToolTip_main.SetToolTip(Me.Button_about, "Displays program information")
+        Me.Button_about.UseVisualStyleBackColor = True
         '
-        'LinkLabel1
+        'LinkLabel_site
         '
-        Me.LinkLabel1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.LinkLabel1.AutoSize = True
-        Me.LinkLabel1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
-        Me.LinkLabel1.Location = New System.Drawing.Point(12, 396)
-        Me.LinkLabel1.Name = "LinkLabel1"
-        Me.LinkLabel1.Size = New System.Drawing.Size(152, 18)
-        Me.LinkLabel1.TabIndex = 9
-        Me.LinkLabel1.TabStop = True
-        Me.LinkLabel1.Text = "More at TorriLin.com"
-        Me.ToolTip_main.SetToolTip(Me.LinkLabel1, "More brilliant utilities!")
+        Me.LinkLabel_site.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.LinkLabel_site.AutoSize = True
+        Me.LinkLabel_site.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.LinkLabel_site.Location = New System.Drawing.Point(12, 396)
+        Me.LinkLabel_site.Name = "LinkLabel_site"
+        Me.LinkLabel_site.Size = New System.Drawing.Size(152, 18)
+        Me.LinkLabel_site.TabIndex = 9
+        Me.LinkLabel_site.TabStop = True
+        Me.LinkLabel_site.Text = "More at TorriLin.com"
+        Me.ToolTip_main.SetToolTip(Me.LinkLabel_site, "More brilliant utilities!")
         '
         'NotifyIcon_main
         '
@@ -326,16 +326,16 @@ Partial Class Form_main
         Me.ToolTip_main.SetToolTip(Me.Button_support, "Displays the list of supported graphics cards")
         Me.Button_support.UseVisualStyleBackColor = True
         '
-        'PictureBox1
+        'PictureBox_status
         '
-        Me.PictureBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.PictureBox1.Image = My.Resources.Search48
-        Me.PictureBox1.Location = New System.Drawing.Point(669, 123)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(48, 48)
-        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
-        Me.PictureBox1.TabIndex = 2
-        Me.PictureBox1.TabStop = False
+        Me.PictureBox_status.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.PictureBox_status.Image = My.Resources.Search48
+        Me.PictureBox_status.Location = New System.Drawing.Point(669, 123)
+        Me.PictureBox_status.Name = "PictureBox_status"
+        Me.PictureBox_status.Size = New System.Drawing.Size(48, 48)
+        Me.PictureBox_status.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.PictureBox_status.TabIndex = 2
+        Me.PictureBox_status.TabStop = False
         '
         'Timer_main
         '
@@ -357,14 +357,14 @@ Partial Class Form_main
         Me.ClientSize = New System.Drawing.Size(729, 430)
         Me.Controls.Add(Me.Button_support)
         Me.Controls.Add(Me.Button_settings)
-        Me.Controls.Add(Me.LinkLabel1)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.LinkLabel_site)
+        Me.Controls.Add(Me.Button_about)
         Me.Controls.Add(Me.Button_Exit)
         Me.Controls.Add(Me.ProgressBar_upd)
         Me.Controls.Add(Me.Label_status)
         Me.Controls.Add(Me.TextBox_info)
         Me.Controls.Add(Me.Label_latest_ver)
-        Me.Controls.Add(Me.PictureBox1)
+        Me.Controls.Add(Me.PictureBox_status)
         Me.Controls.Add(Me.LinkLabel_download)
         Me.Controls.Add(Me.Label_installed_ver)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -372,21 +372,21 @@ Partial Class Form_main
         Me.Text = "Automatic graphics driver updater"
         Me.ContextMenuStrip_taskbar.ResumeLayout(False)
         Me.ContextMenuStrip_settings.ResumeLayout(False)
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox_status, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
     Friend WithEvents Label_installed_ver As System.Windows.Forms.Label
     Friend WithEvents LinkLabel_download As System.Windows.Forms.LinkLabel
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_status As System.Windows.Forms.PictureBox
     Friend WithEvents Label_latest_ver As System.Windows.Forms.Label
     Friend WithEvents TextBox_info As System.Windows.Forms.TextBox
     Friend WithEvents Label_status As System.Windows.Forms.Label
     Friend WithEvents ProgressBar_upd As System.Windows.Forms.ProgressBar
     Friend WithEvents Button_Exit As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Button_about As System.Windows.Forms.Button
+    Friend WithEvents LinkLabel_site As System.Windows.Forms.LinkLabel
     Friend WithEvents NotifyIcon_main As System.Windows.Forms.NotifyIcon
     Friend WithEvents ContextMenuStrip_taskbar As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents Button_settings As System.Windows.Forms.Button

@@ -238,7 +238,7 @@ Public Class Form_main
         System.Diagnostics.Process.Start(download_address)
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+    Private Sub LinkLabel_site_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel_site.LinkClicked
         System.Diagnostics.Process.Start("http://www.torrilin.com")
     End Sub
 
@@ -249,7 +249,7 @@ Public Class Form_main
         End
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button_about_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_about.Click
         Dim oMyForm As New AboutBox_TorriLin
         MinimizeFootprint()
 
@@ -289,7 +289,7 @@ Public Class Form_main
 
             If status_net = True Then
                 Label_status.Text = "Checking for updates..."
-                Me.PictureBox1.Image = My.Resources.Search48
+                Me.PictureBox_status.Image = My.Resources.Search48
                 ' A visible tray icon is the flag for running in the background throughout this
                 ' class. Minimizing sets it, and restoring clears it.
                 If NotifyIcon_main.Visible = True Then 'if in background
@@ -309,7 +309,7 @@ Public Class Form_main
                 Me.Cursor = Windows.Forms.Cursors.Arrow
                 Label_status.Text = "You are not connected to the internet"
                 Label_latest_ver.Text = ""
-                Me.PictureBox1.Image = My.Resources.Alert48
+                Me.PictureBox_status.Image = My.Resources.Alert48
             End If
             MinimizeFootprint()
         End If
@@ -457,7 +457,7 @@ Public Class Form_main
         ' The comparison is part by part, as versions: "13.12" is newer than "13.9". If
         ' Catalyst_Version is missing, the default message text reaches Version and throws.
         If New Version(latest_rev.ToString.Replace(commachar, ".")) > New Version(md_Ver) Then
-            PictureBox1.Image = My.Resources.Alert48
+            PictureBox_status.Image = My.Resources.Alert48
             Label_status.Text = "You must update your Catalyst drivers. Release date: " + latest_rel_date.ToShortDateString()
             If NotifyIcon_main.Visible Then
                 ' Detached first, so that checks finding an update again while in the tray attach them
@@ -505,7 +505,7 @@ Public Class Form_main
                 End If
             End If
         Else
-            PictureBox1.Image = My.Resources.OK48
+            PictureBox_status.Image = My.Resources.OK48
             Label_status.Text = "You have the latest version available."
             If Me.NotifyIcon_main.Visible Then
                 NotifyIcon_main.Icon = My.Resources.GlobeCheck32

@@ -118,7 +118,7 @@ Public Class StartAndSettingsTests
     Public Sub About_ShowsTheAssemblyInformation()
         Using dialogs As New Dialogs(), form As Form_main = StartMainForm()
             dialogs.Seen.Clear()
-            form.Button2.PerformClick()
+            form.Button_about.PerformClick()
             Dim about As String() = dialogs.Seen.Single().Split("|"c)
             Assert.Equal("About Automatic graphics driver updater", about(0))
             For Each shown In {"Automatic graphics driver updater", "Version: 1.0.0.0", "TorriLin", "Copyright © TorriLin"}
