@@ -6,7 +6,7 @@ Public Class Form_main
     ''' Read once at construction. It turns "." versions into parseable decimals and, for display,
     ''' back again.
     ''' </summary>
-    Public commachar As String = System.Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator  'get the current region decimal separator character
+    Public decimal_separator As String = System.Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator  'get the current region decimal separator character
 
 
     Public x64_System As Boolean = Environment.Is64BitOperatingSystem() 'doublecheck if system is 64-bit
@@ -21,9 +21,9 @@ Public Class Form_main
     ''' The delegates are kept in fields because RemoveHandler in Form_main_Resize must get the same
     ''' instances that AddHandler attached. AddressOf at each call would make new ones.
     ''' </summary>
-    Public handler1 As EventHandler = AddressOf GoToDownload
-    Public handler2 As EventHandler = AddressOf check_driver_updates
-    Public handler3 As EventHandler = AddressOf load_installed_data
+    Public GoToDownload_handler As EventHandler = AddressOf GoToDownload
+    Public check_driver_updates_handler As EventHandler = AddressOf check_driver_updates
+    Public load_installed_data_handler As EventHandler = AddressOf load_installed_data
 
     ''' <summary>
     ''' Trims the process working set. Trimmed pages are faulted back in when next used.
@@ -250,11 +250,11 @@ Public Class Form_main
     End Sub
 
     Private Sub Button_about_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_about.Click
-        Dim oMyForm As New AboutBox_TorriLin
+        Dim about_box As New AboutBox_TorriLin
         MinimizeFootprint()
 
-        oMyForm.ShowDialog()
-        oMyForm.Dispose()
+        about_box.ShowDialog()
+        about_box.Dispose()
         GC.Collect()
     End Sub
 
@@ -425,12 +425,12 @@ Public Class Form_main
     Private Sub AMD_routine(sender As Object, e As EventArgs, down_url As String)
         Dim myCatVer() As String
 
-        Dim wcf As New WebClient
-        Dim tmp_page_str As String
+        Dim web_client As New WebClient
+        Dim page_text As String
         Dim latest_rel_date As Date
         Dim latest_rev As Decimal
-        Dim off_dig As Integer = 5
-        If download_address.Contains("legacy") Then off_dig = 4
+        Dim version_length As Integer = 5
+        If download_address.Contains("legacy") Then version_length = 4
 
         ' The version text starts 26 characters after the marker and is 5 characters long, or 4 on
         ' legacy pages; a shorter version such as 14.4 ends in the backslash before its closing
@@ -439,11 +439,11 @@ Public Class Form_main
         ' Replacing "." with the culture separator lets "13.12" parse as 13.12 under a culture that
         ' uses a comma.
         Try
-            tmp_page_str = wcf.DownloadString(download_address)
-            latest_rev = Decimal.Parse(tmp_page_str.Substring(tmp_page_str.IndexOf("RevisionNumberOWSTEXT\") + 21 + 5, off_dig).TrimEnd("\"c).Replace(".", commachar))
+            page_text = web_client.DownloadString(download_address)
+            latest_rev = Decimal.Parse(page_text.Substring(page_text.IndexOf("RevisionNumberOWSTEXT\") + 21 + 5, version_length).TrimEnd("\"c).Replace(".", decimal_separator))
             ' The 19 characters hold the date, a "T" and the 24-hour time. The T becomes a space to
             ' fit the pattern, and invariant culture keeps the parse the same in every locale.
-            latest_rel_date = Date.ParseExact(tmp_page_str.Substring(tmp_page_str.IndexOf("ReleaseDateOWSDATE\") + 18 + 5, 19).Replace("T", " "), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+            latest_rel_date = Date.ParseExact(page_text.Substring(page_text.IndexOf("ReleaseDateOWSDATE\") + 18 + 5, 19).Replace("T", " "), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
         Catch oops As Exception
             ProgressBar_upd.Style = Windows.Forms.ProgressBarStyle.Continuous
             Me.Cursor = Windows.Forms.Cursors.Arrow
@@ -456,28 +456,28 @@ Public Class Form_main
 
         ' The comparison is part by part, as versions: "13.12" is newer than "13.9". If
         ' Catalyst_Version is missing, the default message text reaches Version and throws.
-        If New Version(latest_rev.ToString.Replace(commachar, ".")) > New Version(md_Ver) Then
+        If New Version(latest_rev.ToString.Replace(decimal_separator, ".")) > New Version(md_Ver) Then
             PictureBox_status.Image = My.Resources.Alert48
             Label_status.Text = "You must update your Catalyst drivers. Release date: " + latest_rel_date.ToShortDateString()
             If NotifyIcon_main.Visible Then
                 ' Detached first, so that checks finding an update again while in the tray attach them
                 ' once, and the one RemoveHandler on restore detaches them.
-                RemoveHandler NotifyIcon_main.BalloonTipClicked, handler1
-                RemoveHandler NotifyIcon_main.DoubleClick, handler2
-                RemoveHandler NotifyIcon_main.DoubleClick, handler3
-                AddHandler NotifyIcon_main.BalloonTipClicked, handler1
-                AddHandler NotifyIcon_main.DoubleClick, handler2
-                AddHandler NotifyIcon_main.DoubleClick, handler3
+                RemoveHandler NotifyIcon_main.BalloonTipClicked, GoToDownload_handler
+                RemoveHandler NotifyIcon_main.DoubleClick, check_driver_updates_handler
+                RemoveHandler NotifyIcon_main.DoubleClick, load_installed_data_handler
+                AddHandler NotifyIcon_main.BalloonTipClicked, GoToDownload_handler
+                AddHandler NotifyIcon_main.DoubleClick, check_driver_updates_handler
+                AddHandler NotifyIcon_main.DoubleClick, load_installed_data_handler
 
                 NotifyIcon_main.Icon = My.Resources.GlobeWarning32
-                NotifyIcon_main.ShowBalloonTip(1000, My.Application.Info.Title, "There are updates for your graphics drivers available!" & Microsoft.VisualBasic.vbCrLf & "New version: " & latest_rev.ToString.Replace(commachar, ".") & Microsoft.VisualBasic.vbCrLf & "Release date: " & latest_rel_date.ToShortDateString() & Microsoft.VisualBasic.vbCrLf & "Click here to download them.", ToolTipIcon.Warning)
-                NotifyIcon_main.Text = "Update your graphics drivers!" & Microsoft.VisualBasic.vbCrLf & "New version: " & latest_rev.ToString.Replace(commachar, ".")
+                NotifyIcon_main.ShowBalloonTip(1000, My.Application.Info.Title, "There are updates for your graphics drivers available!" & Microsoft.VisualBasic.vbCrLf & "New version: " & latest_rev.ToString.Replace(decimal_separator, ".") & Microsoft.VisualBasic.vbCrLf & "Release date: " & latest_rel_date.ToShortDateString() & Microsoft.VisualBasic.vbCrLf & "Click here to download them.", ToolTipIcon.Warning)
+                NotifyIcon_main.Text = "Update your graphics drivers!" & Microsoft.VisualBasic.vbCrLf & "New version: " & latest_rev.ToString.Replace(decimal_separator, ".")
             End If
 
             ' Only a menu item sender gets a closing message box. The timer and startup checks
             ' stay silent apart from the balloon.
             If sender.GetType().ToString() = "System.Windows.Forms.ToolStripMenuItem" Then
-                Microsoft.VisualBasic.MsgBox("Finished driver check. New updates to your graphics card were found!" & Microsoft.VisualBasic.vbCrLf & "New version: " & latest_rev.ToString.Replace(commachar, ".") & Microsoft.VisualBasic.vbCrLf & "Release date: " & latest_rel_date.ToString(), Microsoft.VisualBasic.vbExclamation, My.Application.Info.Title)
+                Microsoft.VisualBasic.MsgBox("Finished driver check. New updates to your graphics card were found!" & Microsoft.VisualBasic.vbCrLf & "New version: " & latest_rev.ToString.Replace(decimal_separator, ".") & Microsoft.VisualBasic.vbCrLf & "Release date: " & latest_rel_date.ToString(), Microsoft.VisualBasic.vbExclamation, My.Application.Info.Title)
             End If
             Me.LinkLabel_download.Visible = True
 
@@ -519,7 +519,7 @@ Public Class Form_main
             End If
 
         End If
-        Label_latest_ver.Text = "Latest version available: " + latest_rev.ToString.Replace(commachar, ".")
+        Label_latest_ver.Text = "Latest version available: " + latest_rev.ToString.Replace(decimal_separator, ".")
 
         ProgressBar_upd.Style = Windows.Forms.ProgressBarStyle.Continuous
         Me.Cursor = Windows.Forms.Cursors.Arrow
@@ -617,23 +617,23 @@ Public Class Form_main
 
             MinimizeFootprint()
         Else
-            RemoveHandler NotifyIcon_main.BalloonTipClicked, handler1
-            RemoveHandler NotifyIcon_main.DoubleClick, handler2
-            RemoveHandler NotifyIcon_main.DoubleClick, handler3
+            RemoveHandler NotifyIcon_main.BalloonTipClicked, GoToDownload_handler
+            RemoveHandler NotifyIcon_main.DoubleClick, check_driver_updates_handler
+            RemoveHandler NotifyIcon_main.DoubleClick, load_installed_data_handler
         End If
     End Sub
 
     Private Sub Button_support_Click(sender As Object, e As EventArgs) Handles Button_support.Click
         'create a new form object at run time
-        Dim f2 As New Form
-        f2.Height = 700
-        f2.Width = 450
-        f2.ShowInTaskbar = False
-        f2.MinimizeBox = False
-        f2.StartPosition = FormStartPosition.CenterParent
-        f2.Icon = AboutBox_TorriLin.Icon
-        f2.MaximizeBox = False
-        f2.Text = "List of supported graphics products"
+        Dim support_form As New Form
+        support_form.Height = 700
+        support_form.Width = 450
+        support_form.ShowInTaskbar = False
+        support_form.MinimizeBox = False
+        support_form.StartPosition = FormStartPosition.CenterParent
+        support_form.Icon = AboutBox_TorriLin.Icon
+        support_form.MaximizeBox = False
+        support_form.Text = "List of supported graphics products"
 
         Dim txt_box As New TextBox
         txt_box.Multiline = True
@@ -668,8 +668,8 @@ Public Class Form_main
             + "AMD Mobility Radeon HD 4000/3000/2000 Series"
 
         txt_box.TabStop = False
-        f2.Controls.Add(txt_box)
-        f2.ShowDialog()
+        support_form.Controls.Add(txt_box)
+        support_form.ShowDialog()
 
 
     End Sub
@@ -703,10 +703,10 @@ Public Class Form_main
     ''' text.
     ''' </summary>
     Private Sub ToolStripComboBox_drv_upd_interval_TextChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox_drv_upd_interval.TextChanged
-        Dim t As Integer
+        Dim interval_hours As Integer
         Try
-            t = Integer.Parse(Me.ToolStripComboBox_drv_upd_interval.Text)
-            If t > 595 Then
+            interval_hours = Integer.Parse(Me.ToolStripComboBox_drv_upd_interval.Text)
+            If interval_hours > 595 Then
                 Throw New ArgumentException("Exception Occured")
             Else
                 My.Settings.DrvUpdInterval = UInt16.Parse(Me.ToolStripComboBox_drv_upd_interval.Text)

@@ -11,10 +11,10 @@ Module Updating
     ''' is said; with True (the menu item) the newest version and a failed download are told too.
     ''' </summary>
     Public Sub CheckForUpdates(ByVal show_all As Boolean)
-        Dim wcf As New Net.WebClient
+        Dim web_client As New Net.WebClient
         Dim latest_ver As Version
         Try
-            latest_ver = New Version(wcf.DownloadString(version_address).Trim())
+            latest_ver = New Version(web_client.DownloadString(version_address).Trim())
         Catch oops As Exception
             If show_all Then
                 MsgBox("Error downloading new version info. Configuring the app to run with admin rights or checking your Internet connection may fix the problem." & vbCrLf & "Message: " & oops.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.Title)
