@@ -38,8 +38,7 @@ Public Class Form_main
     Private Sub Form_main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         If My.Settings.AutoStart = True Then
-            Dim reg_key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
-            Dim reg_key_run As Microsoft.Win32.RegistryKey = reg_key.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            Dim reg_key_run As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
 
             Dim readValue As String = reg_key_run.GetValue("AutoGraphicsUpdater", "none")
 
@@ -115,11 +114,10 @@ Public Class Form_main
 
         'set the timer
         If My.Settings.DrvUpdInterval > 0 Then
-            Dim max_timer_interval As Integer = 2142000000
             ' Hours become milliseconds: 24 gives 86,400,000 ms, and the cap of 595 gives
             ' 2,142,000,000, just under Integer.MaxValue (2,147,483,647). The interval is set only
             ' here, so a changed setting applies from the next start.
-            Me.Timer_main.Interval = Integer.Parse(My.Settings.DrvUpdInterval * 60 * 60 * 1000)
+            Me.Timer_main.Interval = My.Settings.DrvUpdInterval * 60 * 60 * 1000
             Me.Timer_main.Start()
         End If
 
@@ -269,8 +267,7 @@ Public Class Form_main
             ' The lambda keeps the original sender, which AMD_routine later tests to decide
             ' whether a finished check shows a message box. Calls from Load or the timer pass the
             ' form, and menu clicks pass the menu item.
-            Dim newd As New check_driver_updatesDelegate(Sub() check_driver_updates(sender, e))
-            Me.BeginInvoke(newd)
+            Me.BeginInvoke(New check_driver_updatesDelegate(Sub() check_driver_updates(sender, e)))
         Else
             Me.ProgressBar_upd.Style = Windows.Forms.ProgressBarStyle.Marquee
             Me.Cursor = Windows.Forms.Cursors.AppStarting
@@ -386,7 +383,6 @@ Public Class Form_main
                     Else
                         download_address = "http://support.amd.com/en-us/download/desktop/legacy?product=legacy2&os=Windows%20XP%20-%2064&RenderOnServer=true"
                     End If
-                    download_address += ""
                 Else
                     download_address = "http://support.amd.com/en-us/download/desktop/legacy?product=legacy2&os=Windows%20XP%20-%20Professional/Home&RenderOnServer=true"
                 End If
@@ -451,12 +447,11 @@ Public Class Form_main
             Exit Sub
         End Try
         myCatVer = GetMyCatalystVer()
-        Dim md_Ver As String = myCatVer(0)
 
 
         ' The comparison is part by part, as versions: "13.12" is newer than "13.9". If
         ' Catalyst_Version is missing, the default message text reaches Version and throws.
-        If New Version(latest_rev.ToString.Replace(decimal_separator, ".")) > New Version(md_Ver) Then
+        If New Version(latest_rev.ToString.Replace(decimal_separator, ".")) > New Version(myCatVer(0)) Then
             PictureBox_status.Image = My.Resources.Alert48
             Label_status.Text = "You must update your Catalyst drivers. Release date: " + latest_rel_date.ToShortDateString()
             If NotifyIcon_main.Visible Then
@@ -486,12 +481,10 @@ Public Class Form_main
             If myCatVer(0) = "13.11" And (myCatVer(4).Substring(2, 5) = "13.12") Then
                 If MsgBox("We have detected that although you have the Catalyst 13.12 drivers installed, the system still reports an earlier version." & Microsoft.VisualBasic.vbCrLf & "This is a known AMD bug of version 13.12." & Microsoft.VisualBasic.vbCrLf & Microsoft.VisualBasic.vbCrLf & "Do you want to fix the version number to the correct one?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "AMD did not update version number correctly") = MsgBoxResult.Yes Then
                     Try
-                        Dim reg_key As Microsoft.Win32.RegistryKey
-                        reg_key = Microsoft.Win32.Registry.LocalMachine
                         Dim reg_key_driver_info As Microsoft.Win32.RegistryKey
                         ' Writing under HKLM needs administrator rights. Without them the
                         ' exception goes to the catch below.
-                        reg_key_driver_info = reg_key.OpenSubKey("SYSTEM\CurrentControlSet\Control\Class\{4d36e968-e325-11ce-bfc1-08002be10318}\0000", True)
+                        reg_key_driver_info = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Class\{4d36e968-e325-11ce-bfc1-08002be10318}\0000", True)
 
                         reg_key_driver_info.SetValue("Catalyst_Version", "13.12")
                         Me.LinkLabel_download.Visible = False
@@ -536,14 +529,11 @@ Public Class Form_main
     ''' </summary>
     Private Sub load_installed_data()
         If Me.InvokeRequired Then
-            Dim oo As New load_installed_dataDelegate(AddressOf load_installed_data)
-            Me.BeginInvoke(oo)
+            Me.BeginInvoke(New load_installed_dataDelegate(AddressOf load_installed_data))
         Else
             Dim myCatVer() As String
             myCatVer = GetMyCatalystVer()
-            Dim mydrv_Ver As String
-            mydrv_Ver = myCatVer(0)
-            Label_installed_ver.Text = "Your installed Catalyst version: " + mydrv_Ver
+            Label_installed_ver.Text = "Your installed Catalyst version: " + myCatVer(0)
             TextBox_info.Text = "Manufacturer: " + myCatVer(3) + _
                 Microsoft.VisualBasic.vbCrLf + "Graphics Card: " + GetGraphicsCardName() + _
                 Microsoft.VisualBasic.vbCrLf + "Catalyst Control Center version: " + myCatVer(4) + _
@@ -560,19 +550,15 @@ Public Class Form_main
         If Me.ToolStripMenuItem_upd_drv_at_start.CheckState = Windows.Forms.CheckState.Checked Then
             My.Settings.AutoStart = True
             Me.ToolStripMenuItem_check_for_app_updates.Enabled = True
-            Dim reg_key As Microsoft.Win32.RegistryKey
-            reg_key = Microsoft.Win32.Registry.CurrentUser
             Dim reg_key_run As Microsoft.Win32.RegistryKey
-            reg_key_run = reg_key.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            reg_key_run = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
 
             reg_key_run.SetValue("AutoGraphicsUpdater", My.Application.Info.DirectoryPath & "\AutoGraphicsUpdater.exe /autorun")
         Else
             My.Settings.AutoStart = False
             Me.ToolStripMenuItem_check_for_app_updates.Enabled = False
-            Dim reg_key As Microsoft.Win32.RegistryKey
-            reg_key = Microsoft.Win32.Registry.CurrentUser
             Dim reg_key_run As Microsoft.Win32.RegistryKey
-            reg_key_run = reg_key.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            reg_key_run = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
 
             ' With False, a missing value is ignored instead of raising an exception.
             reg_key_run.DeleteValue("AutoGraphicsUpdater", False)
