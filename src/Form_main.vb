@@ -629,28 +629,28 @@ Public Class Form_main
         txt_box.Dock = DockStyle.Fill
 
         txt_box.Text = "AMD Desktop/APU products supported:" + _
-            Chr(13) + Chr(10) + _
-            Chr(13) + Chr(10) + _
-            "AMD Radeon™ R9 290/280/270 Series" + Chr(13) + Chr(10) _
-            + "AMD Radeon R7 260/250/240 Series" + Chr(13) + Chr(10) _
-            + "AMD Radeon™" + ChrW(8203) + " HD 7900/7800/7700/7300 Series" + ChrW(8203) + Chr(13) + Chr(10) _
-            + "AMD Radeon HD 7660D/7560D Series" + Chr(13) + Chr(10) _
-            + "AMD Radeon HD 6900/6800/6700/6600/6500/6300/6200 Series" + Chr(13) + Chr(10) _
-            + "AMD Radeon HD 6550D/6530D/6410D/6370D/6310D Series" + Chr(13) + Chr(10) _
-            + "ATI Radeon HD 5900/5800/5700/5600/5500/5400 Series" + Chr(13) + Chr(10) _
-            + Chr(13) + Chr(10) _
-            + "AMD Mobility products supported:" + Chr(13) + Chr(10) _
-            + Chr(13) + Chr(10) _
-            + "AMD Mobility Radeon™ HD 8000M/7000M Series" + Chr(13) + Chr(10) _
-            + "AMD Mobility Radeon HD 6900M/6800M/6300M/6300/6200 Series" + Chr(13) + Chr(10) _
-            + "AMD Mobility  Radeon HD 5800/5700/5600/5400/5100 Series" + Chr(13) + Chr(10) _
-            + "AMD Radeon HD 6620G/6520G/6480G/6380G/6310G/6250G Series" + Chr(13) + Chr(10) _
-            + "AMD PowerXpress™ enabled notebooks using AMD chipsets" + Chr(13) + Chr(10) _
-            + Chr(13) + Chr(10) _
-            + "AMD Legacy products supported:" + Chr(13) + Chr(10) _
-            + Chr(13) + Chr(10) _
-            + "AMD Radeon HD 4000/3000/2000 Series" + Chr(13) + Chr(10) _
-            + "AMD Radeon HD Series AGP" + Chr(13) + Chr(10) _
+            vbCrLf + _
+            vbCrLf + _
+            "AMD Radeon™ R9 290/280/270 Series" + vbCrLf _
+            + "AMD Radeon R7 260/250/240 Series" + vbCrLf _
+            + "AMD Radeon™" + ChrW(8203) + " HD 7900/7800/7700/7300 Series" + ChrW(8203) + vbCrLf _
+            + "AMD Radeon HD 7660D/7560D Series" + vbCrLf _
+            + "AMD Radeon HD 6900/6800/6700/6600/6500/6300/6200 Series" + vbCrLf _
+            + "AMD Radeon HD 6550D/6530D/6410D/6370D/6310D Series" + vbCrLf _
+            + "ATI Radeon HD 5900/5800/5700/5600/5500/5400 Series" + vbCrLf _
+            + vbCrLf _
+            + "AMD Mobility products supported:" + vbCrLf _
+            + vbCrLf _
+            + "AMD Mobility Radeon™ HD 8000M/7000M Series" + vbCrLf _
+            + "AMD Mobility Radeon HD 6900M/6800M/6300M/6300/6200 Series" + vbCrLf _
+            + "AMD Mobility  Radeon HD 5800/5700/5600/5400/5100 Series" + vbCrLf _
+            + "AMD Radeon HD 6620G/6520G/6480G/6380G/6310G/6250G Series" + vbCrLf _
+            + "AMD PowerXpress™ enabled notebooks using AMD chipsets" + vbCrLf _
+            + vbCrLf _
+            + "AMD Legacy products supported:" + vbCrLf _
+            + vbCrLf _
+            + "AMD Radeon HD 4000/3000/2000 Series" + vbCrLf _
+            + "AMD Radeon HD Series AGP" + vbCrLf _
             + "AMD Mobility Radeon HD 4000/3000/2000 Series"
 
         txt_box.TabStop = False
@@ -744,7 +744,7 @@ Public Class Form_main
                 Me.ToolStripMenuItem_bootdelay.Text = "Delay until check at boot: " & My.Settings.BootDelay.ToString & " sec"
             End If
         Catch oops As Exception
-            If MsgBox(If(oops.InnerException, oops).Message & Chr(13) & Chr(10) & "Please type a valid integer number (e.g. 60)", MsgBoxStyle.OkCancel + MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.Retry Then
+            If MsgBox(If(oops.InnerException, oops).Message & vbCrLf & "Please type a valid integer number (e.g. 60)", MsgBoxStyle.OkCancel + MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.Retry Then
                 ToolStripMenuItem_bootdelay_Click(sender, e)
             End If
         End Try
